@@ -81,6 +81,7 @@ Public Class ForgotPassword
         uxSendOtp.Visible = False
         uxLoginID.Enabled = True
         uxEmailID.Enabled = True
+        RegularExpressionValidator2.Enabled = True
         uxMobileNo.Enabled = True
         uxcustomerID.Value = Nothing
         Session.Remove("ForgotPwdCustomerId")
@@ -210,6 +211,7 @@ Public Class ForgotPassword
                             uxloginIdView.Visible = False
                             uxMobileNo.Enabled = False
                             uxEmailID.Enabled = False
+                            RegularExpressionValidator2.Enabled = False
 
 
                         End If
