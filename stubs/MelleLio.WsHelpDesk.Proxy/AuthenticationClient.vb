@@ -24,24 +24,24 @@ Namespace MelleLio.WsHelpDesk.Proxy
         End Function
 
         Public Function GetLoginID(ByVal loginId As String) As DataSet
-            Dim result As New DataSet()
-            Dim table As DataTable = result.Tables.Add()
-            table.Columns.Add("CustomerId")
-            table.Columns.Add("LoginId")
-            SyncLock Store
-                Dim customer As DataRow = FindCustomer("LoginId", loginId)
-                If customer IsNot Nothing Then table.Rows.Add(customer("CustomerId"), customer("LoginId"))
-            End SyncLock
-            Return result
+            Return CustomerDataSet("LoginId", loginId, "CustomerId", "LoginId")
         End Function
 
         Public Function getEmailID(ByVal customerId As String) As DataSet
+            Return CustomerDataSet("CustomerId", customerId, "Email")
+        End Function
+
+        ' A DataSet of one table with those columns, holding the row of the customer whose column
+        ' holds value, where there is one.
+        Private Shared Function CustomerDataSet(ByVal column As String, ByVal value As String, ByVal ParamArray columns() As String) As DataSet
             Dim result As New DataSet()
             Dim table As DataTable = result.Tables.Add()
-            table.Columns.Add("EmailId")
+            For Each name As String In columns
+                table.Columns.Add(name)
+            Next
             SyncLock Store
-                Dim customer As DataRow = FindCustomer("CustomerId", customerId)
-                If customer IsNot Nothing Then table.Rows.Add(customer("Email"))
+                Dim customer As DataRow = FindCustomer(column, value)
+                If customer IsNot Nothing Then table.Rows.Add(Array.ConvertAll(columns, Function(name) customer(name)))
             End SyncLock
             Return result
         End Function
