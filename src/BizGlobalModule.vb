@@ -18,6 +18,7 @@ Public Module BizGlobalModule
                 If dsEmailID.Tables(0).Rows.Count > 0 AndAlso Not IsDBNull(dsEmailID.Tables(0).Rows(0).Item(0)) Then message.To.Add(CStr(dsEmailID.Tables(0).Rows(0).Item(0)))
             End If
             Dim mobile As String = If(media <> 2, proxyAuth.GetMobileNo(CStr(customerId)), String.Empty)
+            proxyAuth.Close()
             If mobile <> String.Empty Then message.To.Add(mobile & "@" & System.Configuration.ConfigurationManager.AppSettings("SmsGatewayDomain"))
             message.Subject = "Your OTP"
             message.Body = "Your OTP for resetting your password is " & otp & "."
@@ -34,7 +35,9 @@ Public Module BizGlobalModule
     ' True only when otp is the newest OTP sent to the login's customer for that type; an OTP that
     ' passes is spent. The other arguments are not used here.
     Public Function ValidateOTP(ByVal loginId As String, ByVal otp As String, ByVal otpType As String, ByVal reference As String, ByVal detail As String, ByVal request As System.Web.HttpRequest, ByVal remarks As String, ByVal channel As String) As Boolean
-        Dim dsloginID As DataSet = New MelleLio.WsHelpDesk.Proxy.AuthenticationClient().GetLoginID(loginId)
+        Dim proxyAuth As New MelleLio.WsHelpDesk.Proxy.AuthenticationClient
+        Dim dsloginID As DataSet = proxyAuth.GetLoginID(loginId)
+        proxyAuth.Close()
         If dsloginID.Tables(0).Rows.Count = 0 Then Return False
         Dim key As String = dsloginID.Tables(0).Rows(0).Item("CustomerId").ToString & "|" & otpType
         SyncLock SentOtps

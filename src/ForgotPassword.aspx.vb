@@ -68,6 +68,9 @@ Public Class ForgotPassword
             End If
         End If
     End Sub
+    Protected Sub Page_Unload(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Unload
+        proxyAuth.Close()
+    End Sub
     Protected Sub clear()
         uxLoginID.Text = String.Empty
         uxEmailID.Text = String.Empty

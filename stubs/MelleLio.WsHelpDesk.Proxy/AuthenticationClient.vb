@@ -87,5 +87,9 @@ Namespace MelleLio.WsHelpDesk.Proxy
             Next
             Return password.ToString()
         End Function
+
+        ' Closes the proxy; the stand-in holds no connection.
+        Public Sub Close()
+        End Sub
     End Class
 End Namespace
