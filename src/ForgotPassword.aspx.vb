@@ -41,7 +41,7 @@ Public Class ForgotPassword
     Private proxyAuth As New AuthenticationClient
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         If Not System.Configuration.ConfigurationManager.AppSettings("CompanyName") Is Nothing Then
-            uxCompanyName.Text = " " & System.Configuration.ConfigurationManager.AppSettings("CompanyName").ToString()
+            uxCompanyName.Text = " " & System.Configuration.ConfigurationManager.AppSettings("CompanyName")
             Me.Title = uxCompanyName.Text
         Else
             uxCompanyName.Text = " Internet Banking"
@@ -131,7 +131,7 @@ Public Class ForgotPassword
             End If
         Catch ex As Exception
             uxMessageInfo.Visible = True
-            uxMessageInfo.Text = ex.Message.ToString
+            uxMessageInfo.Text = ex.Message
         End Try
     End Sub
     Private Sub uxSubmit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles uxSubmit.Click
@@ -202,7 +202,7 @@ Public Class ForgotPassword
                     End If
 
                     If proxyAuth.IsClientEmailAvailable(custId, CStr(Session("ForgotPwdEmailId")), CStr(Session("ForgotPwdMobileNo")), Media) = True Then
-                        Dim sendOTPresult As String = BizGlobalModule.SendOTP(CInt(custId), CStr(1), Media)
+                        Dim sendOTPresult As String = BizGlobalModule.SendOTP(CInt(custId), "1", Media)
                         uxMessageInfo.Visible = True
                         uxMessageInfo.Text = sendOTPresult
                         If sendOTPresult.ToUpper.Contains("OTP") Then
@@ -241,7 +241,7 @@ Public Class ForgotPassword
 
             uxOTP.Text = String.Empty
 
-            Dim sendOTPresult As String = BizGlobalModule.SendOTP(CInt(CStr(Session("ForgotPwdCustomerId"))), CStr(1), Media)
+            Dim sendOTPresult As String = BizGlobalModule.SendOTP(CInt(Session("ForgotPwdCustomerId")), "1", Media)
             uxMessageInfo.Visible = True
             uxMessageInfo.Text = sendOTPresult
 
